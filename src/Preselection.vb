@@ -4,7 +4,7 @@ Imports System.IO
 Public Class Preselection
     Public Shared Function AppPath() As String
         Dim a As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly
-        Return IO.Path.GetDirectoryName(a.GetName.CodeBase)
+        Return IO.Path.GetDirectoryName(a.Location)
     End Function
 
     Public Shared Function getpreselection() As String

@@ -101,13 +101,13 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
     End Sub
 
     ''' <summary>
-    ''' Returns the folder of the running assembly, taken from its CodeBase. The settings file is
+    ''' Returns the folder of the running assembly, taken from its Location. The settings file is
     ''' kept there.
     ''' </summary>
     Public Function AppPath() As String
         Dim assem As System.Reflection.Assembly
         assem = System.Reflection.Assembly.GetExecutingAssembly()
-        Return Path.GetDirectoryName(assem.GetName().CodeBase)
+        Return Path.GetDirectoryName(assem.Location)
     End Function
 
 

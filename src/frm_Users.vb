@@ -36,7 +36,7 @@ Public Class frm_Users
     ''' </summary>
     Public Function AppPath() As String
         Dim pathAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly
-        Return IO.Path.GetDirectoryName(pathAssembly.GetName.CodeBase)
+        Return IO.Path.GetDirectoryName(pathAssembly.Location)
     End Function
     Private Sub MenuItem2_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Popup
 

@@ -129,11 +129,11 @@ Public Class frm_main
     End Sub
 
     ''' <summary>
-    ''' CodeBase is the full path of the assembly; GetDirectoryName removes the file name, so
+    ''' Location is the full path of the assembly; GetDirectoryName removes the file name, so
     ''' "\Dir\app.exe" gives "\Dir".
     ''' </summary>
     Public Shared Function GetApplicationDirectory() As String
-        Dim codeBase As String = System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase()
+        Dim codeBase As String = System.Reflection.Assembly.GetExecutingAssembly().Location
         Dim theRoot As String
         theRoot = System.IO.Path.GetDirectoryName(codeBase)
         Return theRoot

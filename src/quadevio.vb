@@ -2,7 +2,7 @@ Imports System.IO
 
 Public Class quadevio
     Public Shared Function getexenameandpath() As String
-        Dim exe As String = System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase
+        Dim exe As String = System.Reflection.Assembly.GetExecutingAssembly().Location
         Return exe
     End Function
 
