@@ -42,6 +42,7 @@ Public Class frm_main
     End Function
 
     'process information structure
+    <StructLayout(LayoutKind.Sequential)> _
     Public Class ProcessInfo
         ''' <summary>
         ''' The field order follows the native PROCESS_INFORMATION structure, so keep it as it is.
@@ -117,7 +118,7 @@ Public Class frm_main
 
             Dim count As Integer
             For count = 0 To ENTRIES.Length - 1
-                If ENTRIES(count).ExeFile.ToLower = "mccsms2go.exe" Then
+                If ENTRIES(count).ExeFile.ToLower = "galsarensms2go.exe" Then
                     Activate.Checked = True
                 End If
             Next
@@ -283,6 +284,8 @@ Public Class frm_main
         Dim myModalForm As New SMS2Mail.frm_Email
         myModalForm.PictureBox1.Image = PictureBox1.Image
         myModalForm.ShowDialog()
+        ' The dialog stores its edits in the shared settings at once, so Save has them to write.
+        changed = True
         ' Re-reads tmp_sendmail so the checkbox shows any value set while the dialog was open.
         sendmail.Checked = tmp_sendmail
     End Sub
@@ -291,6 +294,7 @@ Public Class frm_main
         Dim myModalForm1 As New SMS2Mail.frm_Format
         myModalForm1.PictureBox1.Image = PictureBox1.Image
         myModalForm1.ShowDialog()
+        changed = True
     End Sub
 
     Private Sub sendmail_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sendmail.CheckStateChanged
