@@ -82,7 +82,7 @@ Public MustInherit Class FormsTest
         AddHandler timer.Tick,
             Sub()
                 If shownForm IsNot Nothing Then Return
-                If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod().Name = "OnLoad") Then Return
+                If New StackTrace().GetFrames().Any(Function(frame) frame.GetMethod()?.Name = "OnLoad") Then Return
                 shownForm = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f))
                 If shownForm Is Nothing Then Return
                 timer.Stop()
