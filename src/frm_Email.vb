@@ -18,13 +18,14 @@ Public Class frm_Email
         For tmp = 0 To poomapp.EmailAccounts.Count - 1
             ComboBox1.Items.Add(poomapp.EmailAccounts(tmp).Name)
         Next
+        poomapp.Dispose()
 
         ' Falls back with a message when the saved account name is rejected.
         Try
             ComboBox1.Text = tmp_emailaccount
         Catch ex As Exception
             MsgBox("Account " & tmp_emailaccount & " is not available")
-            ComboBox1.SelectedItem = 0
+            If ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
         End Try
 
         CheckBox1.Checked = tmp_sendmail

@@ -60,6 +60,12 @@ Public Class frm_NewUser
 
         End If
 
+        ' ns.dll separates its fields with '#', so neither the numbers nor the group name may hold one.
+        If InStr(TextBox1.Text, "#") > 0 Or (group And InStr(TextBox2.Text, "#") > 0) Then
+            MessageBox.Show("The character '#' is not allowed!", "", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
+
         ' Spaces are removed only when saving, so the text left for the caller holds none.
         TextBox1.Text = Replace(TextBox1.Text, " ", "")
         DialogResult = Windows.Forms.DialogResult.OK
@@ -82,7 +88,7 @@ Public Class frm_NewUser
     Private Sub TextBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         MenuItem1.Enabled = True
         ' Reset first so a warning shows only while some entry still matches. If several match,
-        ' the label names the last one checked.
+        ' the label names the last one checked. A group name in use is checked again at the end.
         allok(True)
 
         Try
@@ -105,26 +111,19 @@ Public Class frm_NewUser
         End Try
 
 
-        ' The group field appears only when there are at least two non-empty numbers. "a;" splits
-        ' into two parts, the second empty, so a single number with a trailing ';' (as the contact
-        ' browser writes it) needs no group.
-        If Split(TextBox1.Text, ";").Length > 1 Then
-
-            If Split(TextBox1.Text, ";").Length = 2 Then
-                If Split(TextBox1.Text, ";")(1) = "" Then
-                    Showgroup(False)
-                Else
-                    Showgroup(True)
-                End If
-
-            Else
-                Showgroup(True)
-
-            End If
+        ' The group field appears only when there are at least two non-empty numbers, so a single
+        ' number with a trailing ';' (as the contact browser writes it) needs no group.
+        If TextBox1.Text.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries).Length > 1 Then
+            Showgroup(True)
         Else
 
             Showgroup(False)
 
+        End If
+
+        If TextBox2.Visible And gruppen.Contains(TextBox2.Text) Then
+            MenuItem1.Enabled = False
+            gruppennichtok()
         End If
 
     End Sub
@@ -174,6 +173,7 @@ Public Class frm_NewUser
 
             End If
         End If
+        a.Dispose()
 
     End Sub
 
@@ -246,11 +246,11 @@ Public Class frm_NewUser
     End Function
 
     ''' <summary>
-    ''' Any edit first restores the default hint. A name already in gruppen then disables Save and
-    ''' replaces the hint with a warning.
+    ''' Any edit first checks the numbers again, which restores the default hint unless one is in
+    ''' use. A name already in gruppen then disables Save and replaces the hint with a warning.
     ''' </summary>
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
-        allok(True)
+        TextBox1_TextChanged(sender, e)
         If gruppen.Contains(TextBox2.Text) = True Then
             MenuItem1.Enabled = False
             gruppennichtok()

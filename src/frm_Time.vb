@@ -19,6 +19,7 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        Dim MyReader As StreamReader = Nothing
         Try
 
             Dim vtime, vtime1, vtime2, vtime3 As String
@@ -26,7 +27,7 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
             ' seven weekday flags for the first window (Mon to Sun), then seven for the second
             ' window (Mon to Sun, CheckBox15 down to CheckBox9), then four HHMM times. save()
             ' writes the same order, so a change here must be made there too.
-            Dim MyReader As New StreamReader(AppPath() & "\dt.dll")
+            MyReader = New StreamReader(AppPath() & "\dt.dll")
 
             ' CBool parses the "True"/"False" text that WriteLine writes for a Boolean. Setting
             ' Checked already fires the CheckStateChanged handlers, so if both flags were stored
@@ -76,9 +77,10 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
             MyReader.Close()
 
         Catch ex As Exception
-            ' A missing file, an unparsable line or too few lines all end here. save() then writes
-            ' whatever the controls hold: values read before the failure, and designer defaults
-            ' for the rest.
+            ' A missing file, an unparsable line or too few lines all end here. The file is closed,
+            ' and save() then writes whatever the controls hold: values read before the failure,
+            ' and designer defaults for the rest.
+            If MyReader IsNot Nothing Then MyReader.Close()
             save()
         End Try
 
@@ -134,12 +136,12 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
         MyWriter.WriteLine(CheckBox11.Checked)
         MyWriter.WriteLine(CheckBox10.Checked)
         MyWriter.WriteLine(CheckBox9.Checked)
-        ' The constructor reads these back by position, so each box must hold exactly two digits.
-        ' LostFocus pads single digits.
-        MyWriter.WriteLine(TextBox1.Text + TextBox2.Text)
-        MyWriter.WriteLine(TextBox3.Text + TextBox4.Text)
-        MyWriter.WriteLine(TextBox8.Text + TextBox7.Text)
-        MyWriter.WriteLine(TextBox6.Text + TextBox5.Text)
+        ' The constructor reads these back by position, so each box is padded to two digits here
+        ' too: LostFocus pads them, but not the box that still has the focus.
+        MyWriter.WriteLine(TextBox1.Text.PadLeft(2, "0"c) + TextBox2.Text.PadLeft(2, "0"c))
+        MyWriter.WriteLine(TextBox3.Text.PadLeft(2, "0"c) + TextBox4.Text.PadLeft(2, "0"c))
+        MyWriter.WriteLine(TextBox8.Text.PadLeft(2, "0"c) + TextBox7.Text.PadLeft(2, "0"c))
+        MyWriter.WriteLine(TextBox6.Text.PadLeft(2, "0"c) + TextBox5.Text.PadLeft(2, "0"c))
 
         MyWriter.Close()
 

@@ -15,6 +15,7 @@ Public Class frm_Users
         Dim f As New frm_Preselection
         f.PictureBox1.Image = PictureBox1.Image
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
@@ -166,6 +167,7 @@ Public Class frm_Users
             ListView1.Items.Add(temp)
             save()
         End If
+        f.Dispose()
     End Sub
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Dim f As New frm_NewUser
@@ -233,12 +235,14 @@ Public Class frm_Users
                 item = Nothing
             End If
         End If
+        f.Dispose()
     End Sub
     Private Sub frm_Users_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ListView1.Font = New Font("Segoe Condensed", 9, FontStyle.Regular)
+        Dim fd As IO.StreamReader = Nothing
         Try
-            Dim fd As New IO.StreamReader(Me.AppPath & "\ns.dll")
+            fd = New IO.StreamReader(Me.AppPath & "\ns.dll")
             Dim temp As String = fd.ReadLine
             Dim i As Integer = 0
             Me.Show()
@@ -256,7 +260,7 @@ Public Class frm_Users
                     tempitem.Text = test(0)
                 End If
                 ' A line with fewer than four fields throws here. The Catch keeps the rows read so
-                ' far.
+                ' far and closes the file, so that save can write it.
                 tempitem.SubItems.Add(test(1))
                 tempitem.SubItems.Add(test(2))
                 tempitem.SubItems.Add(test(3))
@@ -266,6 +270,7 @@ Public Class frm_Users
             End While
             fd.Close()
         Catch q As Exception
+            If fd IsNot Nothing Then fd.Close()
         End Try
         Cursor.Current = System.Windows.Forms.Cursors.Default
         ' With no file or no readable rows, a default catch-all with both marks and no numbers is

@@ -139,6 +139,7 @@ Friend Class frm_browse
                 End If
             Next
         Next
+        os.Dispose()
         Dim boladded As Boolean = False
         If allenummerntoedit.Count > 0 Then
             Dim iLoop2 As Int32
@@ -371,6 +372,12 @@ Friend Class frm_browse
     End Sub
 
     Private Sub MenuItem8_Click(sender As Object, e As EventArgs) Handles MenuItem8.Click
+        ' Loading takes the numbers it ticks out of allenummerntoedit, so the ticked numbers are
+        ' handed to it again, and the reload ticks them as they were.
+        allenummerntoedit.Clear()
+        For Each row As DataRow In ds.Tables(0).Select("Checked = True")
+            allenummerntoedit.Add(row("Mobile"))
+        Next
         LoadingContacts()
     End Sub
 

@@ -80,10 +80,11 @@ Public Class frm_main
     End Function
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim leser As StreamReader = Nothing
         Try
             ' One value per line. The read order here must match the write order in
             ' MenuItem1_Click and MenuItem2_Click, or the values end up in the wrong fields.
-            Dim leser As New StreamReader(GetApplicationDirectory() & ("\settings.xml"))
+            leser = New StreamReader(GetApplicationDirectory() & ("\settings.xml"))
             tmp_sms2calendar = leser.ReadLine
             tmp_loc = leser.ReadLine
             tmp_präfix = leser.ReadLine
@@ -96,6 +97,9 @@ Public Class frm_main
             tmp_emailaccount = leser.ReadLine
             leser.Close()
         Catch
+            ' A file that is too short or holds a line that is no Boolean where one is read ends
+            ' here too. It is closed so that Save can write it.
+            If leser IsNot Nothing Then leser.Close()
             tmp_email = "me@me.com"
         End Try
 
@@ -284,6 +288,7 @@ Public Class frm_main
         Dim myModalForm As New SMS2Mail.frm_Email
         myModalForm.PictureBox1.Image = PictureBox1.Image
         myModalForm.ShowDialog()
+        myModalForm.Dispose()
         ' The dialog stores its edits in the shared settings at once, so Save has them to write.
         changed = True
         ' Re-reads tmp_sendmail so the checkbox shows any value set while the dialog was open.
@@ -294,6 +299,7 @@ Public Class frm_main
         Dim myModalForm1 As New SMS2Mail.frm_Format
         myModalForm1.PictureBox1.Image = PictureBox1.Image
         myModalForm1.ShowDialog()
+        myModalForm1.Dispose()
         changed = True
     End Sub
 
@@ -306,17 +312,20 @@ Public Class frm_main
         Dim myModalForm2 As New SMS2Mail.frm_Info
         myModalForm2.PictureBox1.Image = PictureBox1.Image
         myModalForm2.ShowDialog()
+        myModalForm2.Dispose()
     End Sub
 
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         Dim myModalForm As New SMS2Mail.frm_Users
         myModalForm.PictureBox1.Image = PictureBox1.Image
         myModalForm.ShowDialog()
+        myModalForm.Dispose()
     End Sub
 
     Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         Dim myModalForm As New SMS2Mail.frm_Time
         myModalForm.PictureBox1.Image = PictureBox1.Image
         myModalForm.ShowDialog()
+        myModalForm.Dispose()
     End Sub
 End Class

@@ -9,6 +9,8 @@ Imports System.IO
 Namespace Microsoft.WindowsMobile.PocketOutlook
 
     Public Class OutlookSession
+        Implements IDisposable
+
         Public ReadOnly EmailAccounts As New List(Of EmailAccount)
         Public ReadOnly Contacts As New ContactFolder
 
@@ -29,6 +31,10 @@ Namespace Microsoft.WindowsMobile.PocketOutlook
             If Not IO.File.Exists(file) Then Return New String() {}
             Return IO.File.ReadAllLines(file)
         End Function
+
+        ''' <summary>The store's files are read whole when the session opens, so none is left open.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class EmailAccount

@@ -40,6 +40,15 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub SaveAfterAShortSettingsFileWritesAllTheSettings()
+        File.WriteAllLines(ProgramFile("settings.xml"), SavedSettings.Take(6))
+        Dim main As frm_main = StartProgram()
+        main.sendmail.CheckState = CheckState.Checked
+        Save(main)
+        Assert.Equal(10, File.ReadAllLines(ProgramFile("settings.xml")).Length)
+    End Sub
+
+    <Fact>
     Public Sub SaveWithoutAChangeWritesNothing()
         Save(StartProgram())
         Assert.False(File.Exists(ProgramFile("settings.xml")))

@@ -53,7 +53,20 @@ Public Class TimeTests
                          dialog.TextBox2.Text = "5"
                          dialog.TextBox1.Focus()
                          Assert.Equal("05", dialog.TextBox2.Text)
+
+                         ' Save from a box that still has the focus pads it too.
+                         dialog.TextBox8.Text = "9"
+                         dialog.TextBox8.Focus()
+                         dialog.MenuItem1.PerformClick()
                      End Sub)
+        Assert.Equal("0900", File.ReadAllLines(ProgramFile("dt.dll"))(18))
+    End Sub
+
+    <Fact>
+    Public Sub AShortSettingsFileKeepsWhatItHoldsAndIsWrittenAnew()
+        File.WriteAllLines(ProgramFile("dt.dll"), {"False", "True"})
+        TimeSettings(Sub(dialog) Assert.Equal({False, True}, {dialog.CheckBox1.Checked, dialog.CheckBox16.Checked}))
+        Assert.Equal(20, File.ReadAllLines(ProgramFile("dt.dll")).Length)
     End Sub
 
     <Fact>

@@ -73,12 +73,28 @@ Public Class UsersTests
     End Sub
 
     <Fact>
+    Public Sub AShortLineEndsTheReadingAndTheNextSaveStillWrites()
+        File.WriteAllLines(ProgramFile("ns.dll"), {"All other#x#x#", "0711111111###0711111111", "0722222222", "0799999999###0799999999"})
+        UserSettings(Sub(users)
+                         NewUser(users, Sub(dialog)
+                                            dialog.TextBox1.Text = "0733333333"
+                                            dialog.MenuItem1.PerformClick()
+                                        End Sub)
+                     End Sub)
+        Assert.Equal({"All other#x#x#", "0711111111###0711111111", "0733333333###0733333333"}, Stored())
+    End Sub
+
+    <Fact>
     Public Sub SeveralNumbersNeedAGroupName()
         UserSettings(Sub(users)
                          NewUser(users, Sub(dialog)
                                             dialog.TextBox1.Text = "0791111111;0792222222"
                                             Assert.True(dialog.TextBox2.Visible)
                                             ' Save shows a message and keeps the dialog open.
+                                            Shown(Of Form)(Sub() dialog.MenuItem1.PerformClick(), Sub(box) Assert.IsNotType(Of frm_NewUser)(box))
+                                            Assert.True(dialog.Visible)
+                                            ' ns.dll separates its fields with '#', so a name holding one is refused.
+                                            dialog.TextBox2.Text = "Te#am"
                                             Shown(Of Form)(Sub() dialog.MenuItem1.PerformClick(), Sub(box) Assert.IsNotType(Of frm_NewUser)(box))
                                             Assert.True(dialog.Visible)
                                             dialog.TextBox2.Text = "Team"
@@ -102,6 +118,9 @@ Public Class UsersTests
                                             dialog.TextBox1.Text = "+41792222222"
                                             Assert.False(dialog.MenuItem1.Enabled)
                                             Assert.Contains("'+41792222222'", dialog.Label2.Text)
+                                            dialog.TextBox1.Text = "+41792222222;0793333333"
+                                            dialog.TextBox2.Text = "Friends"
+                                            Assert.False(dialog.MenuItem1.Enabled)
                                         End Sub)
                      End Sub)
     End Sub
@@ -113,6 +132,9 @@ Public Class UsersTests
                          NewUser(users, Sub(dialog)
                                             dialog.TextBox1.Text = "0793333333;0794444444"
                                             dialog.TextBox2.Text = "Team"
+                                            Assert.False(dialog.MenuItem1.Enabled)
+                                            Assert.Contains("'Team'", dialog.Label2.Text)
+                                            dialog.TextBox1.Text = "0793333333;0795555555"
                                             Assert.False(dialog.MenuItem1.Enabled)
                                             Assert.Contains("'Team'", dialog.Label2.Text)
                                         End Sub)
@@ -201,11 +223,12 @@ Public Class UsersTests
     End Sub
 
     <Fact>
-    Public Sub BrowseRefreshReloadsTheStore()
-        BrowseContacts("", Sub(browse)
+    Public Sub BrowseRefreshReloadsTheStoreAndKeepsTheTicks()
+        BrowseContacts("0041791234567", Sub(browse)
             File.AppendAllText(Path.Combine(Environment.GetEnvironmentVariable("POCKETOUTLOOK_STORE"), "contacts.txt"), "Frei" & vbTab & "Eva" & vbTab & "Team" & vbTab & "0770000000" & vbLf)
+            browse.ListView1.Items(2).Checked = True
             browse.MenuItem8.PerformClick()
-            Assert.Contains("-Frei Eva=0770000000", Listed(browse))
+            Assert.Equal({"+Muster Hans=0791234567", "-Keller Anna=+41791112233", "+Brunner Peter=0764445566", "-Frei Eva=0770000000"}, Listed(browse))
             Assert.Contains("Team", browse.ComboBox1.Items.Cast(Of String))
         End Sub)
     End Sub
