@@ -259,8 +259,9 @@ Public Class frm_Users
                 Else
                     tempitem.Text = test(0)
                 End If
-                ' A line with fewer than four fields throws here. The Catch keeps the rows read so
-                ' far and closes the file, so that save can write it.
+                ' A line with fewer than four fields gets empty ones, so the lines after it are
+                ' still read and kept by the next save.
+                If test.Length < 4 Then ReDim Preserve test(3)
                 tempitem.SubItems.Add(test(1))
                 tempitem.SubItems.Add(test(2))
                 tempitem.SubItems.Add(test(3))

@@ -253,9 +253,10 @@ Friend Class frm_browse
             dv.RowFilter = "Kategorie like ''" + " and Mobile not like ''"
 
         Else
-            ' Quotes are doubled to stay a valid filter literal. The % wildcards match any
-            ' category list that contains the text.
-            dv.RowFilter = "Kategorie like '%" + Replace(Me.ComboBox1.SelectedItem.ToString, "'", "''") + "%" + "' and Mobile not like ''"
+            ' Quotes are doubled to stay a valid filter literal. The category list is wrapped in
+            ' commas, so only a whole entry matches, after "," or ", ".
+            Dim kat As String = Replace(Me.ComboBox1.SelectedItem.ToString, "'", "''")
+            dv.RowFilter = "(',' + Kategorie + ',' like '%," + kat + ",%' or ',' + Kategorie + ',' like '%, " + kat + ",%') and Mobile not like ''"
         End If
         Label1.Text = "Filtering, please wait..."
         Refreshlistview()

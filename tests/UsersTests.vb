@@ -73,7 +73,7 @@ Public Class UsersTests
     End Sub
 
     <Fact>
-    Public Sub AShortLineEndsTheReadingAndTheNextSaveStillWrites()
+    Public Sub AShortLineAndTheLinesAfterItAreKeptByTheNextSave()
         File.WriteAllLines(ProgramFile("ns.dll"), {"All other#x#x#", "0711111111###0711111111", "0722222222", "0799999999###0799999999"})
         UserSettings(Sub(users)
                          NewUser(users, Sub(dialog)
@@ -81,7 +81,7 @@ Public Class UsersTests
                                             dialog.MenuItem1.PerformClick()
                                         End Sub)
                      End Sub)
-        Assert.Equal({"All other#x#x#", "0711111111###0711111111", "0733333333###0733333333"}, Stored())
+        Assert.Equal({"All other#x#x#", "0711111111###0711111111", "0722222222###", "0733333333###0733333333", "0799999999###0799999999"}, Stored())
     End Sub
 
     <Fact>
