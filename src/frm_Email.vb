@@ -3,7 +3,7 @@ Imports Microsoft.WindowsMobile.PocketOutlook
 Public Class frm_Email
 
 
-    Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Email_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CheckBox1.Enabled = False
         Cursor.Current = Cursors.WaitCursor
         ' Shown and pumped first so the form and wait cursor paint before the slow Outlook session

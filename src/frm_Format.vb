@@ -43,7 +43,7 @@ Public Class frm_Format
     ''' Setting each Text raises that box's TextChanged handler, which writes the same value back to
     ''' its own tmp_ field, so the order of these lines does not matter.
     ''' </summary>
-    Private Sub Form3_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_Format_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         loc.Text = tmp_loc
         präfix.Text = tmp_präfix
         from.Text = tmp_from

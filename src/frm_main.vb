@@ -79,7 +79,7 @@ Public Class frm_main
         End If
     End Function
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frm_main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim leser As StreamReader = Nothing
         Try
             ' One value per line. The read order here must match the write order in
@@ -108,7 +108,7 @@ Public Class frm_main
         sendmail.Checked = tmp_sendmail
 
         ' Autostart is derived only from whether this shortcut exists, so the file name must stay
-        ' the same as the one written and deleted in CheckBox2_CheckStateChanged.
+        ' the same as the one written and deleted in Autostart_CheckStateChanged.
         If System.IO.File.Exists(startuppath() & "\galsarenSMS2Go.lnk") Then
             Autostart.Checked = True
         End If
@@ -228,8 +228,8 @@ Public Class frm_main
         tmp_sms2calendar = sms2calendar.Checked
     End Sub
 
-    Private Sub CheckBox1_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Activate.CheckStateChanged
-        ' Form1_Load sets Activate and Autostart before clearing startup, so this guard keeps
+    Private Sub Activate_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Activate.CheckStateChanged
+        ' frm_main_Load sets Activate and Autostart before clearing startup, so this guard keeps
         ' loading from starting the forwarder or rewriting the shortcut.
         If startup = False Then
             changed = True
@@ -259,7 +259,7 @@ Public Class frm_main
         startuppath = OpenNETCF.EnvironmentEx.GetFolderPath(OpenNETCF.EnvironmentEx.SpecialFolder.Startup)
     End Function
 
-    Private Sub CheckBox2_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Autostart.CheckStateChanged
+    Private Sub Autostart_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Autostart.CheckStateChanged
         ' Same startup guard as for Activate, so loading does not rewrite or delete the shortcut.
         If startup = False Then
             changed = True
