@@ -68,9 +68,9 @@ Public Class frm_Users
 
         ' Row 0 is the catch-all. It is kept out of the sort and re-added first, so it always
         ' stays at index 0. This needs at least one row.
-        Dim tempa As String = ListView1.Items(0).SubItems.Item(1).Text
-        Dim tempb As String = ListView1.Items(0).SubItems.Item(2).Text
-        Dim tempc As String = ListView1.Items(0).SubItems.Item(3).Text
+        Dim allOtherEmail As String = ListView1.Items(0).SubItems.Item(1).Text
+        Dim allOtherCalendar As String = ListView1.Items(0).SubItems.Item(2).Text
+        Dim allOtherNumbers As String = ListView1.Items(0).SubItems.Item(3).Text
         For i As Integer = 1 To ListView1.Items.Count - 1
             ' Fields are joined with "#", and the same format is written to the file. A "#" inside
             ' a name or number field would split into extra fields when read back.
@@ -80,19 +80,19 @@ Public Class frm_Users
         Array.Sort(strOutline)
         Dim tempitem As New ListViewItem
         tempitem.Text = "All other"
-        tempitem.SubItems.Add(tempa)
-        tempitem.SubItems.Add(tempb)
-        tempitem.SubItems.Add(tempc)
+        tempitem.SubItems.Add(allOtherEmail)
+        tempitem.SubItems.Add(allOtherCalendar)
+        tempitem.SubItems.Add(allOtherNumbers)
         ListView1.Items.Add(tempitem)
         For i As Integer = 0 To strOutline.Length - 1
             If strOutline(i) = "" Then
             Else
-                Dim julius() As String = Microsoft.VisualBasic.Split(strOutline(i), "#")
+                Dim fields() As String = Microsoft.VisualBasic.Split(strOutline(i), "#")
                 Dim tempitem2 As New ListViewItem
-                tempitem2.Text = julius(0)
-                tempitem2.SubItems.Add(julius(1))
-                tempitem2.SubItems.Add(julius(2))
-                tempitem2.SubItems.Add(julius(3))
+                tempitem2.Text = fields(0)
+                tempitem2.SubItems.Add(fields(1))
+                tempitem2.SubItems.Add(fields(2))
+                tempitem2.SubItems.Add(fields(3))
                 ListView1.Items.Add(tempitem2)
             End If
         Next
@@ -251,20 +251,20 @@ Public Class frm_Users
             ' ReadLine returns Nothing at end of file, and Nothing <> "" is False, so reading
             ' stops at end of file or at the first blank line.
             While temp <> ""
-                Dim test As String() = Split(temp, "#")
+                Dim fields As String() = Split(temp, "#")
                 Dim tempitem As New ListViewItem
                 ' The first stored line always becomes the catch-all row, whatever name it holds.
                 If i = 0 Then
                     tempitem.Text = "All other"
                 Else
-                    tempitem.Text = test(0)
+                    tempitem.Text = fields(0)
                 End If
                 ' A line with fewer than four fields gets empty ones, so the lines after it are
                 ' still read and kept by the next save.
-                If test.Length < 4 Then ReDim Preserve test(3)
-                tempitem.SubItems.Add(test(1))
-                tempitem.SubItems.Add(test(2))
-                tempitem.SubItems.Add(test(3))
+                If fields.Length < 4 Then ReDim Preserve fields(3)
+                tempitem.SubItems.Add(fields(1))
+                tempitem.SubItems.Add(fields(2))
+                tempitem.SubItems.Add(fields(3))
                 ListView1.Items.Add(tempitem)
                 i += 1
                 temp = fd.ReadLine

@@ -220,13 +220,13 @@ Friend Class frm_browse
             ProgressBar1.Value = (iLoop1 * 50) / dv.Count + 50
 
             Dim lvItem As ListViewItem = New ListViewItem
-            Dim nuname As String = dv.Item(iLoop1).Row(2).ToString + " " + dv.Item(iLoop1).Row(3).ToString
+            Dim displayName As String = dv.Item(iLoop1).Row(2).ToString + " " + dv.Item(iLoop1).Row(3).ToString
             ' With no last name the joined name starts with a space, which is cut here.
-            If Mid(nuname, 1, 1) = " " Then
-                nuname = Mid(nuname, 2, nuname.Length - 1)
+            If Mid(displayName, 1, 1) = " " Then
+                displayName = Mid(displayName, 2, displayName.Length - 1)
             End If
             Application.DoEvents()
-            lvItem.SubItems(0).Text = nuname
+            lvItem.SubItems(0).Text = displayName
             lvItem.SubItems.Add(dv.Item(iLoop1).Row(0).ToString)
             lvItem.SubItems.Add(dv.Item(iLoop1).Row(5).ToString)
             If dv.Item(iLoop1)("Checked") = True Then

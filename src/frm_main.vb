@@ -172,13 +172,13 @@ Public Class frm_main
     ''' Returns the text between "&lt;" and "&gt;": "Name &lt;123&gt;" gives "123". Input without
     ''' "&lt;" comes back unchanged.
     ''' </summary>
-    Public Function holmirmaldienummer(ByVal dnummere As String)
-        Dim mrtemºp() As String = Split(dnummere, "<")
+    Public Function holmirmaldienummer(ByVal entry As String)
+        Dim parts() As String = Split(entry, "<")
         Dim ergebnis As String
-        If mrtemºp.Length > 1 Then
-            ergebnis = Replace(mrtemºp(1), ">", "")
+        If parts.Length > 1 Then
+            ergebnis = Replace(parts(1), ">", "")
         Else
-            ergebnis = dnummere
+            ergebnis = entry
         End If
         Return ergebnis
 

@@ -12,15 +12,15 @@ Public Class quadevio
         ' Label is main version, two-digit year, month, day, hour and minute of the program file's
         ' write time; "2" at 2009-03-07 14:05 gives "2.090307-1405".
         Return "Version: " & Chr(13) & Chr(10) & _
-        HauptVersion & "." & Mid(CStr(dti.LastWriteTime.Year), 3, 2) & machmalgut(CStr(dti.LastWriteTime.Month), 2) & _
-        machmalgut(CStr(dti.LastWriteTime.Day), 2) & _
-        "-" & machmalgut(CStr(dti.LastWriteTime.Hour), 2) & machmalgut(CStr(dti.LastWriteTime.Minute), 2)
+        HauptVersion & "." & Mid(CStr(dti.LastWriteTime.Year), 3, 2) & PadWithZeros(CStr(dti.LastWriteTime.Month), 2) & _
+        PadWithZeros(CStr(dti.LastWriteTime.Day), 2) & _
+        "-" & PadWithZeros(CStr(dti.LastWriteTime.Hour), 2) & PadWithZeros(CStr(dti.LastWriteTime.Minute), 2)
     End Function
 
     ''' <summary>
     ''' Left-pads with zeros to length; longer values return unchanged.
     ''' </summary>
-    Private Shared Function machmalgut(ByVal value As String, ByVal length As Integer)
+    Private Shared Function PadWithZeros(ByVal value As String, ByVal length As Integer)
         Dim tmp As String = ""
         If value.Length < length Then
             For i As Integer = 1 To length - value.Length
