@@ -403,73 +403,65 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
     ''' </summary>
     Private Sub TextBox1_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox1.SelectionStart = TextBox1.Text.Length
     End Sub
     Private Sub TextBox2_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox2.SelectionStart = TextBox2.Text.Length
     End Sub
     Private Sub TextBox4_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox4.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox4.SelectionStart = TextBox4.Text.Length
     End Sub
     Private Sub TextBox3_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox3.SelectionStart = TextBox3.Text.Length
     End Sub
     Private Sub TextBox5_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox5.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox5.SelectionStart = TextBox5.Text.Length
     End Sub
     Private Sub TextBox6_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox6.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox6.SelectionStart = TextBox6.Text.Length
     End Sub
     Private Sub TextBox7_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox7.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox7.SelectionStart = TextBox7.Text.Length
     End Sub
     Private Sub TextBox8_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox8.GotFocus
         Dim pControlHandle As IntPtr
-        Dim State As Integer
-        pControlHandle = frm_NewUser.GetFocus()
+        pControlHandle = GetFocus()
 
-        State = SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
+        SendMessage(pControlHandle, EM_SETINPUTMODE, EIM_SPELL, EIM_NUMBERS)
 
         TextBox8.SelectionStart = TextBox8.Text.Length
     End Sub

@@ -24,7 +24,6 @@ Friend Class frm_browse
     Private Sub MenuItem4_Click(sender As Object, e As EventArgs) Handles MenuItem4.Click
         Me.DialogResult = DialogResult.OK
         Dim i As Int32
-        Dim telopdracht As String = ""
         Module1.allenummern.Clear()
         ' This overwrites the current filter so that ticked rows from every category are returned.
         ' ItemCheck keeps Checked in the table up to date.

@@ -84,7 +84,7 @@ Public Class frm_main
         Try
             ' One value per line. The read order here must match the write order in
             ' MenuItem1_Click and MenuItem2_Click, or the values end up in the wrong fields.
-            leser = New StreamReader(GetApplicationDirectory() & ("\settings.xml"))
+            leser = New StreamReader(GetApplicationDirectory() & "\settings.xml")
             tmp_sms2calendar = leser.ReadLine
             tmp_loc = leser.ReadLine
             tmp_präfix = leser.ReadLine
@@ -118,7 +118,6 @@ Public Class frm_main
             ' Any process whose file name matches, ignoring case, marks Activate as checked. If
             ' listing fails, the error is ignored and Activate stays unchecked.
             Dim ENTRIES() As OpenNETCF.ToolHelp.ProcessEntry = OpenNETCF.ToolHelp.ProcessEntry.GetProcesses
-            Dim flag = False
 
             Dim count As Integer
             For count = 0 To ENTRIES.Length - 1
@@ -139,26 +138,24 @@ Public Class frm_main
     ''' </summary>
     Public Shared Function GetApplicationDirectory() As String
         Dim codeBase As String = System.Reflection.Assembly.GetExecutingAssembly().Location
-        Dim theRoot As String
-        theRoot = System.IO.Path.GetDirectoryName(codeBase)
-        Return theRoot
+        Return System.IO.Path.GetDirectoryName(codeBase)
     End Function
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         ' Settings are written only if something changed since loading; the program exits either
         ' way.
         If changed = True Then
-            Dim schreiber As New StreamWriter(GetApplicationDirectory() & ("\settings.xml"))
-            schreiber.WriteLine((tmp_sms2calendar))
-            schreiber.WriteLine((tmp_loc))
-            schreiber.WriteLine((tmp_präfix))
-            schreiber.WriteLine((tmp_from))
-            schreiber.WriteLine((tmp_Message))
-            schreiber.WriteLine((tmp_category))
-            schreiber.WriteLine((tmp_exchange))
-            schreiber.WriteLine((tmp_sendmail))
-            schreiber.WriteLine((tmp_email))
-            schreiber.WriteLine((tmp_emailaccount))
+            Dim schreiber As New StreamWriter(GetApplicationDirectory() & "\settings.xml")
+            schreiber.WriteLine(tmp_sms2calendar)
+            schreiber.WriteLine(tmp_loc)
+            schreiber.WriteLine(tmp_präfix)
+            schreiber.WriteLine(tmp_from)
+            schreiber.WriteLine(tmp_Message)
+            schreiber.WriteLine(tmp_category)
+            schreiber.WriteLine(tmp_exchange)
+            schreiber.WriteLine(tmp_sendmail)
+            schreiber.WriteLine(tmp_email)
+            schreiber.WriteLine(tmp_emailaccount)
             schreiber.Close()
         End If
         Application.Exit()
@@ -187,17 +184,17 @@ Public Class frm_main
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         ' Same save as MenuItem2_Click; the line order must stay identical.
         If changed = True Then
-            Dim schreiber1 As New StreamWriter(GetApplicationDirectory() & ("\settings.xml"))
-            schreiber1.WriteLine((tmp_sms2calendar))
-            schreiber1.WriteLine((tmp_loc))
-            schreiber1.WriteLine((tmp_präfix))
-            schreiber1.WriteLine((tmp_from))
-            schreiber1.WriteLine((tmp_Message))
-            schreiber1.WriteLine((tmp_category))
-            schreiber1.WriteLine((tmp_exchange))
-            schreiber1.WriteLine((tmp_sendmail))
-            schreiber1.WriteLine((tmp_email))
-            schreiber1.WriteLine((tmp_emailaccount))
+            Dim schreiber1 As New StreamWriter(GetApplicationDirectory() & "\settings.xml")
+            schreiber1.WriteLine(tmp_sms2calendar)
+            schreiber1.WriteLine(tmp_loc)
+            schreiber1.WriteLine(tmp_präfix)
+            schreiber1.WriteLine(tmp_from)
+            schreiber1.WriteLine(tmp_Message)
+            schreiber1.WriteLine(tmp_category)
+            schreiber1.WriteLine(tmp_exchange)
+            schreiber1.WriteLine(tmp_sendmail)
+            schreiber1.WriteLine(tmp_email)
+            schreiber1.WriteLine(tmp_emailaccount)
             schreiber1.Close()
         End If
         Application.Exit()
@@ -265,7 +262,7 @@ Public Class frm_main
             changed = True
             If Autostart.Checked = True Then
                 Try
-                    Dim schreiber3 As New StreamWriter(startuppath() & ("\galsarenSMS2Go.lnk"))
+                    Dim schreiber3 As New StreamWriter(startuppath() & "\galsarenSMS2Go.lnk")
                     ' The shortcut is plain text that names the executable in quotes.
                     schreiber3.Write("38#" & Chr(34) & GetApplicationDirectory() & "\galsarenSMS2Go.exe" & Chr(34))
                     schreiber3.Close()
@@ -275,7 +272,7 @@ Public Class frm_main
                 End Try
             Else
                 Try
-                    System.IO.File.Delete(startuppath() & ("\galsarenSMS2Go.lnk"))
+                    System.IO.File.Delete(startuppath() & "\galsarenSMS2Go.lnk")
                 Catch ex As Exception
                     MsgBox("1")
                 End Try

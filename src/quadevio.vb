@@ -2,8 +2,7 @@ Imports System.IO
 
 Public Class quadevio
     Public Shared Function getexenameandpath() As String
-        Dim exe As String = System.Reflection.Assembly.GetExecutingAssembly().Location
-        Return exe
+        Return System.Reflection.Assembly.GetExecutingAssembly().Location
     End Function
 
     Public Shared Function VersionsInfo(ByVal HauptVersion As String) As String
