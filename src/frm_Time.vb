@@ -64,12 +64,10 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
             TextBox2.Text = Mid(vtime, 3, 2)
             TextBox3.Text = Mid(vtime1, 1, 2)
             TextBox4.Text = Mid(vtime1, 3, 2)
-            'vtime2
-            TextBox8.Text = Mid(vtime2, 1, 2)
             ' In the second window, TextBox8 and TextBox6 are the start and end hours, and
             ' TextBox7 and TextBox5 the minutes. This pairing must match the one in save().
+            TextBox8.Text = Mid(vtime2, 1, 2)
             TextBox7.Text = Mid(vtime2, 3, 2)
-            '=============
             TextBox6.Text = Mid(vtime3, 1, 2)
             TextBox5.Text = Mid(vtime3, 3, 2)
 
@@ -119,7 +117,6 @@ Partial Public Class frm_Time : Inherits System.Windows.Forms.Form
     Private Sub save()
 
         Dim MyWriter As New StreamWriter(AppPath() & "\dt.dll")
-        'CheckBox1
         MyWriter.WriteLine(CheckBox1.Checked)
         MyWriter.WriteLine(CheckBox16.Checked)
         MyWriter.WriteLine(CheckBox2.Checked)

@@ -264,7 +264,7 @@ Public Class frm_main
                 Try
                     Dim schreiber3 As New StreamWriter(startuppath() & "\galsarenSMS2Go.lnk")
                     ' The shortcut is plain text that names the executable in quotes.
-                    schreiber3.Write("38#" & Chr(34) & GetApplicationDirectory() & "\galsarenSMS2Go.exe" & Chr(34))
+                    schreiber3.Write("38#" & ControlChars.Quote & GetApplicationDirectory() & "\galsarenSMS2Go.exe" & ControlChars.Quote)
                     schreiber3.Close()
 
                 Catch ex As Exception

@@ -10,7 +10,7 @@ Public Class quadevio
 
         ' Label is main version, two-digit year, month, day, hour and minute of the program file's
         ' write time; "2" at 2009-03-07 14:05 gives "2.090307-1405".
-        Return "Version: " & Chr(13) & Chr(10) & _
+        Return "Version: " & vbCrLf & _
         HauptVersion & "." & Mid(CStr(dti.LastWriteTime.Year), 3, 2) & PadWithZeros(CStr(dti.LastWriteTime.Month), 2) & _
         PadWithZeros(CStr(dti.LastWriteTime.Day), 2) & _
         "-" & PadWithZeros(CStr(dti.LastWriteTime.Hour), 2) & PadWithZeros(CStr(dti.LastWriteTime.Minute), 2)
