@@ -137,8 +137,8 @@ Public Class frm_main
     ''' "\Dir\app.exe" gives "\Dir".
     ''' </summary>
     Public Shared Function GetApplicationDirectory() As String
-        Dim codeBase As String = System.Reflection.Assembly.GetExecutingAssembly().Location
-        Return System.IO.Path.GetDirectoryName(codeBase)
+        Dim location As String = System.Reflection.Assembly.GetExecutingAssembly().Location
+        Return System.IO.Path.GetDirectoryName(location)
     End Function
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
